@@ -63,6 +63,11 @@ Public Class AnagrammiTests
         Assert.Equal(Expected(Function(w) w Like "?arino"), Search("?arino"))
         Assert.Equal(Expected(Function(w) w Like "carin?"), Search("carin?"))
         Assert.Contains("carino", Search("?arino"))
+        ' Picking the full length after a pattern search keeps the pattern's list and offers no add.
+        Dim listed = Search("ca?in?")
+        form.ComboBox1.SelectedIndex = 0
+        Assert.Equal(listed, form.RichTextBox1.Lines)
+        Assert.False(form.ButAggiungi.Enabled)
     End Sub
 
     <Fact>

@@ -46,6 +46,9 @@ Public Class GeneraFileTests
 
     <Fact>
     Public Sub CharacterCountFillsDefaultsAndBringsBackTheLastTextOver20()
+        f.txtFileName.Text = ""
+        f.txtNumCarat.Text = "3"
+        Assert.False(f.butGeneraFile.Enabled)
         f.txtFileName.Text = "x.txt"
         f.txtNumCarat.Text = "12"
         Assert.Equal("0123456789AB", f.txtCaratInChiaro.Text)

@@ -46,6 +46,13 @@ Public Class OrdinamentoTests
         File.WriteAllLines(sorted, {"a", "a", "b", "B", "c"})
         ord.CreaFileSenzaDoppioniSuFileOrdinatoRnd(sorted, unique)
         Assert.Equal({"a", "b", "c"}, File.ReadAllLines(unique))
-        File.Delete(numbered) : File.Delete(sorted) : File.Delete(unique)
+
+        ' A text file to random-access records and back.
+        Dim records = Path.GetTempFileName(), back = Path.GetTempFileName()
+        File.Delete(records)
+        Assert.Equal(3, ord.CreaFileRandom(unique, records))
+        Assert.Equal(3, ord.CreaFileSequenziale(records, back))
+        Assert.Equal({"a", "b", "c"}, File.ReadAllLines(back))
+        File.Delete(numbered) : File.Delete(sorted) : File.Delete(unique) : File.Delete(records) : File.Delete(back)
     End Sub
 End Class

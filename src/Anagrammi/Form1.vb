@@ -109,6 +109,8 @@ Public Class Form1
     End Sub
 
     Private Sub ComboBox1_SelectedIndexChanged(sender As Object, e As EventArgs) Handles ComboBox1.SelectedIndexChanged
+        ' A length only applies to anagrams: "?" and "*" are not letters to rearrange.
+        If TextParola.Text.Contains("?") Or TextParola.Text.Contains("*") Then Exit Sub
         Ricerca(TextParola.Text)
         LabInfo.Text = msgAnagrammi
     End Sub

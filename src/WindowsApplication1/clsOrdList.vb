@@ -136,11 +136,11 @@ Public Class clsOrdList
     End Function
 
     ''' <summary>
-    ''' Smallest exponent i of at least 1 with 2^i &gt;= Value. Example: 5 gives 3 (8) and 4 gives
-    ''' 2; a Value of 0 or less gives 0.
+    ''' Smallest exponent i with 2^i &gt;= Value. Example: 5 gives 3 (8), 4 gives 2 and 1 gives 0;
+    ''' a Value of 0 or less gives 0.
     ''' </summary>
     Private Function PotenzaDiDueNonInferiore(ByVal Value As Long) As Integer
-        Dim c1 As Long, i As Integer
+        Dim c1 As Long = 1, i As Integer
         While c1 < Value
             i = i + 1
             c1 = 2 ^ i
@@ -368,12 +368,14 @@ Fine:
     End Function
 
 
-    Public Function CreaFileRandom() As Long
+    Public Function CreaFileRandom(ByVal NewPathFileSeq As String, ByVal NewPathFileRnd As String) As Long
         Dim LineItem As String
         Dim FreeFile2 As Integer, FreeFile3 As Integer
 
         FreeFile2 = FreeFile()
+        FileOpen(FreeFile2, NewPathFileSeq, OpenMode.Input, OpenAccess.Read, OpenShare.Default)
         FreeFile3 = FreeFile()
+        FileOpen(FreeFile3, NewPathFileRnd, OpenMode.Random, OpenAccess.Write, OpenShare.Default)
         Do Until EOF(FreeFile2)
             LineItem = LineInput(FreeFile2)
             FilePut(FreeFile3, LineItem)            'Write pone le " attorno all'input: MAI USARE WRITE 
@@ -383,7 +385,7 @@ Fine:
 
     End Function
 
-    Public Function CreaFileSequenziale(ByVal NewPathFileRnd As String) As Long
+    Public Function CreaFileSequenziale(ByVal NewPathFileRnd As String, ByVal NewPathFileSeq As String) As Long
 
         Dim FreeFile1 As Integer, FreeFile2 As Integer
         Dim LineItem As String
@@ -391,10 +393,12 @@ Fine:
         FreeFile2 = FreeFile()
         FileOpen(FreeFile2, NewPathFileRnd, OpenMode.Random, OpenAccess.Read, OpenShare.Default) '-1 default
         FreeFile1 = FreeFile()
+        FileOpen(FreeFile1, NewPathFileSeq, OpenMode.Output, OpenAccess.Write, OpenShare.Default)
         Do Until EOF(FreeFile2)
             FileGet(FreeFile2, LineItem)
             PrintLine(FreeFile1, LineItem)            'Write pone le " attorno all'input: MAI USARE WRITE 
         Loop
+        CreaFileSequenziale = Loc(FreeFile2)
         FileClose(FreeFile1) : FileClose(FreeFile2)
     End Function
 

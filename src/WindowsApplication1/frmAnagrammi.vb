@@ -86,6 +86,7 @@ Public Class frmAnagrammi
                 numFinestre = numCarat
                 flagNumFinestre = True
                 TestoNumCarat = txtNumCarat.Text
+                TestoCaratInChiaro = txtCaratInChiaro.Text
                 If numCarat > 0 And numFinestre > 0 Then
                     lblNumOfComb.Text = Format(NumOfCombin(numCarat, numFinestre), "#,0.")
                 End If
@@ -146,7 +147,7 @@ Public Class frmAnagrammi
 
 
         Dim cifre() As String
-        ReDim cifre(Fix(Val(txtNumCarat.Text)) - 1)
+        ReDim cifre(numCarat - 1)
         For i = 1 To numCarat
             cifre(i - 1) = Mid(txtCaratInChiaro.Text, i, 1)
         Next
@@ -311,7 +312,7 @@ Public Class frmAnagrammi
 
 
         Dim cifre() As String
-        ReDim cifre(Fix(Val(txtNumCarat.Text)) - 1)
+        ReDim cifre(numCarat - 1)
         For i = 1 To numCarat
             cifre(i - 1) = Mid(txtCaratInChiaro.Text, i, 1)
         Next
@@ -410,7 +411,7 @@ Public Class frmAnagrammi
         Dim pos As New clsCombinazioni
 
         Dim cifre() As String
-        ReDim cifre(Fix(Val(txtNumCarat.Text)) - 1)
+        ReDim cifre(numCarat - 1)
         ' CInt holds because the generate button is enabled only while the count is at most
         ' 26908184.
         Dim numTotComb As Integer = CInt(NumOfCombin(numCarat, numFinestre))
@@ -525,14 +526,14 @@ Public Class frmAnagrammi
     End Function
 
     Private Sub lblNumOfComb_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lblNumOfComb.TextChanged
-        ' The button is disabled when the count is above 26908184 or zero. The same limit is
-        ' repeated in txtFileName_TextChanged and RadioButton2_CheckedChanged, so all three must
-        ' be kept equal.
+        ' The button is disabled when the count is above 26908184 or zero, or the file name is
+        ' empty. The same rule is repeated in txtFileName_TextChanged and
+        ' RadioButton2_CheckedChanged, so all three must be kept equal.
         If NumOfCombin(numCarat, numFinestre) > 26908184 Or NumOfCombin(numCarat, numFinestre) = 0 Then
             butGeneraFile.Enabled = False
             lblNumOfComb.ForeColor = Color.Red
         Else
-            butGeneraFile.Enabled = True
+            butGeneraFile.Enabled = txtFileName.Text <> ""
             lblNumOfComb.ForeColor = Control.DefaultForeColor
         End If
     End Sub
