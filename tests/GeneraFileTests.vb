@@ -47,7 +47,7 @@ Public Class GeneraFileTests
     <Fact>
     Public Sub CharacterCountFillsDefaultsAndBringsBackTheLastTextOver20()
         f.txtFileName.Text = ""
-        f.txtNumCarat.Text = "3"
+        f.txtNumCarat.Text = "4"
         Assert.False(f.butGeneraFile.Enabled)
         f.txtFileName.Text = "x.txt"
         f.txtNumCarat.Text = "12"

@@ -49,7 +49,6 @@ Public Class OrdinamentoTests
 
         ' A text file to random-access records and back.
         Dim records = Path.GetTempFileName(), back = Path.GetTempFileName()
-        File.Delete(records)
         Assert.Equal(3, ord.CreaFileRandom(unique, records))
         Assert.Equal(3, ord.CreaFileSequenziale(records, back))
         Assert.Equal({"a", "b", "c"}, File.ReadAllLines(back))
