@@ -18,7 +18,7 @@ Public Class frmAnagrammi
     Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         dir.RootFolder = Environment.SpecialFolder.MyComputer
         dir.SelectedPath = "C:\Users\" & Environment.UserName & "\Documents"
-        lblDir.Text = dir.SelectedPath.ToString
+        lblDir.Text = dir.SelectedPath
         prot.ShowDialog()
         ' A false CodiceDiUscita closes the main form before it can be used.
         If prot.CodiceDiUscita Then
@@ -137,7 +137,7 @@ Public Class frmAnagrammi
     End Sub
     Private Sub butDir_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles butDir.Click
         dir.ShowDialog()
-        lblDir.Text = dir.SelectedPath.ToString
+        lblDir.Text = dir.SelectedPath
     End Sub
     Private Sub GeneraFileRandom()
 
@@ -165,7 +165,6 @@ Public Class frmAnagrammi
         Dim s As Integer
         Dim ValoreUltimoSenzaSeparatore As String
         Dim ff As Integer
-        Dim UsaNumeri() As Integer
 
         If System.IO.File.Exists(lblDir.Text & "\" & txtFileName.Text) = True Then
             s = MsgBox("File già esistente. Sostituirlo?", MsgBoxStyle.OkCancel, "File già esistente.")
@@ -185,7 +184,6 @@ Public Class frmAnagrammi
 
 
         Dim varString As String
-        Dim j As Integer
 
         ' The first record holds the formatted count. Readers must skip it before reaching the
         ' combinations.
@@ -244,13 +242,9 @@ Public Class frmAnagrammi
 
                     If flagInterrompi Then
                         flagInterrompi = False
-                        ReDim UsaNumeri(0)
-                        UsaNumeri(0) = ff
-                        FileClose(UsaNumeri)
+                        FileClose(ff)
                         lblMsgScritt.Text = ""
-                        ReDim UsaNumeri(0)
-                        UsaNumeri(0) = ff
-                        FileClose(UsaNumeri)
+                        FileClose(ff)
 
                         'Leggere file scritto fino a questo punto che non è interrotto e far vedere
                         ff = FreeFile()
@@ -262,9 +256,7 @@ Public Class frmAnagrammi
                             FileGet(ff, varString)
                             coLblVisFile(k - 5).Text = varString
                         Next
-                        ReDim UsaNumeri(0)
-                        UsaNumeri(0) = ff
-                        FileClose(UsaNumeri)
+                        FileClose(ff)
                         flagUltimoFileScrittoRandom = True
                         butGeneraFile.Enabled = True
                         Exit Sub
@@ -282,9 +274,7 @@ Public Class frmAnagrammi
             If Velocizza < 0 Then Exit Do
         Loop
 
-        ReDim UsaNumeri(0)
-        UsaNumeri(0) = ff
-        FileClose(UsaNumeri)
+        FileClose(ff)
         lblMsgScritt.Text = ""
 
 
@@ -299,9 +289,7 @@ Public Class frmAnagrammi
             FileGet(ff, varString)
             coLblVisFile(k - 5).Text = varString
         Next
-        ReDim UsaNumeri(0)
-        UsaNumeri(0) = ff
-        FileClose(UsaNumeri)
+        FileClose(ff)
         flagUltimoFileScrittoRandom = True
 
         butGeneraFile.Enabled = True
@@ -512,8 +500,6 @@ Public Class frmAnagrammi
     ''' the largest value is 20!, about 2.43e18, which still fits in a ULong.
     ''' </summary>
     Private Function NumOfCombin(ByVal numDiCaratt As Integer, ByVal numDiFinest As Integer) As ULong
-        Dim strFattoriale As String
-        Dim strFattoriale2 As String
         Dim res As ULong
         res = 1
         If numDiCaratt = 0 Or numDiFinest = 0 Then
