@@ -436,7 +436,7 @@ Fine:
     ''' in sorted order is kept.
     ''' </summary>
     Public Sub CreaFileSenzaDoppioniDaArray(ByVal NewFileSeqOrdNoDopp As String)
-        Dim FreeFile5 As Long
+        Dim NumeroRiga As Long
         Dim FreeFile4 As Integer
         Dim ConteggioRecord As Long
         Dim LineItem As String
@@ -451,10 +451,10 @@ Fine:
             If LineItem <> LineItemOld Then
                 ' Counts written lines only, so numbering has no gaps: a, a, b are numbered 1 and
                 ' 2.
-                FreeFile5 += 1
+                NumeroRiga += 1
                 ' The checkbox is read for each line at the time of the call.
                 If frmAnagrammi.chkNumera.Checked = True Then
-                    PrintLine(FreeFile4, CStr(FreeFile5) & "           " & LineItem)
+                    PrintLine(FreeFile4, CStr(NumeroRiga) & "           " & LineItem)
                 Else
                     PrintLine(FreeFile4, LineItem)
                 End If

@@ -157,11 +157,11 @@ Public Class frmAnagrammi
         For k = 0 To numFinestre - 1
             finestra(k) = k
         Next
-        Dim Velocizza As Integer = numFinestre - 1
+        Dim Posizione As Integer = numFinestre - 1
         ' finestra starts as 0,1,...,k-1 of strictly increasing indices into cifre. The last slot
         ' is lowered by one so that the first increment in the loop yields that same starting
         ' subset.
-        finestra(Velocizza) = finestra(Velocizza) - 1
+        finestra(Posizione) = finestra(Posizione) - 1
         Dim s As Integer
         Dim ValoreUltimoSenzaSeparatore As String
         Dim ff As Integer
@@ -194,18 +194,18 @@ Public Class frmAnagrammi
         Dim numCombo As Long = 1
 
         Do
-            Do Until Velocizza < 0
-                finestra(Velocizza) += 1
+            Do Until Posizione < 0
+                finestra(Posizione) += 1
                 ' Position p may rise only to numCarat - numFinestre + p, so every later position
                 ' still has a larger index left. With 4 characters and 2 windows, position 0 stops
                 ' at 2 and position 1 at 3, giving the subsets 01, 02, 03, 12, 13, 23.
-                If finestra(Velocizza) > numCarat - numFinestre + Velocizza Then
-                    Velocizza -= 1
+                If finestra(Posizione) > numCarat - numFinestre + Posizione Then
+                    Posizione -= 1
                     ' Leaves only the inner Do. The outer loop re-enters it with the position one
                     ' step to the left, which then advances.
                     Exit Do
                 End If
-                For s = Velocizza + 1 To numFinestre - 1
+                For s = Posizione + 1 To numFinestre - 1
                     ' After a position advances, every slot to its right is reset to consecutive
                     ' values. This keeps the indices strictly increasing, so no character is
                     ' picked twice within a subset.
@@ -249,9 +249,9 @@ Public Class frmAnagrammi
                         'Leggere file scritto fino a questo punto che non è interrotto e far vedere
                         ff = FreeFile()
                         FileOpen(ff, lblDir.Text & "\" & txtFileName.Text, OpenMode.Random)
-                        Dim VarTempoAlleBorse As String
-                        FileGet(ff, VarTempoAlleBorse)
-                        VarTempoAlleBorse = NumCombScritte
+                        Dim varNumComb As String
+                        FileGet(ff, varNumComb)
+                        varNumComb = NumCombScritte
                         For k = 6 To 22
                             FileGet(ff, varString)
                             coLblVisFile(k - 5).Text = varString
@@ -267,11 +267,11 @@ Public Class frmAnagrammi
                 Loop
                 ' Once a subset has been fully expanded, the next step must advance the rightmost
                 ' slot again.
-                If Velocizza < numFinestre - 1 Then Velocizza = numFinestre - 1
+                If Posizione < numFinestre - 1 Then Posizione = numFinestre - 1
             Loop
             ' A position below zero means even slot 0 is past its limit, so every subset has been
             ' produced.
-            If Velocizza < 0 Then Exit Do
+            If Posizione < 0 Then Exit Do
         Loop
 
         FileClose(ff)
@@ -311,8 +311,8 @@ Public Class frmAnagrammi
         For k = 0 To numFinestre - 1
             finestra(k) = k
         Next
-        Dim Velocizza As Integer = numFinestre - 1
-        finestra(Velocizza) = finestra(Velocizza) - 1
+        Dim Posizione As Integer = numFinestre - 1
+        finestra(Posizione) = finestra(Posizione) - 1
 
         If System.IO.File.Exists(lblDir.Text & "\" & txtFileName.Text) = True Then
             Dim s As Integer
@@ -336,13 +336,13 @@ Public Class frmAnagrammi
         Dim numCombo As Long = 1
 
         Do
-            Do Until Velocizza < 0
-                finestra(Velocizza) += 1
-                If finestra(Velocizza) > numCarat - numFinestre + Velocizza Then
-                    Velocizza -= 1
+            Do Until Posizione < 0
+                finestra(Posizione) += 1
+                If finestra(Posizione) > numCarat - numFinestre + Posizione Then
+                    Posizione -= 1
                     Exit Do
                 End If
-                For s = Velocizza + 1 To numFinestre - 1
+                For s = Posizione + 1 To numFinestre - 1
                     finestra(s) = finestra(s - 1) + 1
                 Next
 
@@ -377,9 +377,9 @@ Public Class frmAnagrammi
                     numCombo += 1
                     ValoreUltimo = pos.Successiva
                 Loop
-                If Velocizza < numFinestre - 1 Then Velocizza = numFinestre - 1
+                If Posizione < numFinestre - 1 Then Posizione = numFinestre - 1
             Loop
-            If Velocizza < 0 Then Exit Do
+            If Posizione < 0 Then Exit Do
         Loop
 
         FileClose(ff)
@@ -414,21 +414,21 @@ Public Class frmAnagrammi
         For k = 0 To numFinestre - 1
             finestra(k) = k
         Next
-        Dim Velocizza As Integer = numFinestre - 1
-        finestra(Velocizza) = finestra(Velocizza) - 1
+        Dim Posizione As Integer = numFinestre - 1
+        finestra(Posizione) = finestra(Posizione) - 1
         Dim ff As Integer = FreeFile()
 
         NumCombScritte = 0
         Timer1.Enabled = True
         Dim numCombo As Long = 1
         Do
-            Do Until Velocizza < 0
-                finestra(Velocizza) += 1
-                If finestra(Velocizza) > numCarat - numFinestre + Velocizza Then
-                    Velocizza -= 1
+            Do Until Posizione < 0
+                finestra(Posizione) += 1
+                If finestra(Posizione) > numCarat - numFinestre + Posizione Then
+                    Posizione -= 1
                     Exit Do
                 End If
-                For s = Velocizza + 1 To numFinestre - 1
+                For s = Posizione + 1 To numFinestre - 1
                     finestra(s) = finestra(s - 1) + 1
                 Next
 
@@ -462,9 +462,9 @@ Public Class frmAnagrammi
                     numCombo += 1
                     ValoreUltimo = pos.Successiva
                 Loop
-                If Velocizza < numFinestre - 1 Then Velocizza = numFinestre - 1
+                If Posizione < numFinestre - 1 Then Posizione = numFinestre - 1
             Loop
-            If Velocizza < 0 Then Exit Do
+            If Posizione < 0 Then Exit Do
         Loop
 
         flagUltimoFileScrittoRandom = False
@@ -505,8 +505,8 @@ Public Class frmAnagrammi
         If numDiCaratt = 0 Or numDiFinest = 0 Then
             Return 0
         End If
-        For zzz As Integer = numDiCaratt To numDiCaratt - numDiFinest + 1 Step -1
-            res *= zzz
+        For fattore As Integer = numDiCaratt To numDiCaratt - numDiFinest + 1 Step -1
+            res *= fattore
         Next
         Return res
     End Function
@@ -629,9 +629,9 @@ Public Class frmAnagrammi
     ''' </summary>
     Private Function CiSonoDoppioni(ByVal NewStringa As String) As Boolean
         For i = 1 To Len(NewStringa) - 1
-            Dim Nsng As String
-            Nsng = Mid(NewStringa, i, 1)
-            If InStr(i + 1, NewStringa, Nsng) > 0 Then Return True
+            Dim Carattere As String
+            Carattere = Mid(NewStringa, i, 1)
+            If InStr(i + 1, NewStringa, Carattere) > 0 Then Return True
         Next
         Return False
     End Function
